@@ -82,7 +82,6 @@ Public Class Form1
                     .Parity = Parity.None
                     .DataBits = 8
                     .StopBits = StopBits.One
-                    .ReceivedBytesThreshold = 1024
                     ' ReadLine in ReadDeviceName and ReadVersion stops at a NUL byte. ReadTimeout
                     ' bounds the wait at 200 ms, after which a TimeoutException is thrown.
                     .NewLine = Chr(0)

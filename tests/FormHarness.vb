@@ -15,6 +15,15 @@ Public Module FormHarness
         Return form
     End Function
 
+    ''' <summary>
+    ''' Shows the form and waits until BW1 has found the transmitter and read its settings.
+    ''' </summary>
+    Public Function ShowConnectedForm() As Form1
+        Dim form = ShowForm()
+        WaitUntil(Function() form.flag_Start AndAlso form.BtnOn.Text = "On", 20, "Port Status is On")
+        Return form
+    End Function
+
     Public Sub WaitUntil(condition As Func(Of Boolean), seconds As Integer, what As String)
         Dim deadline = DateTime.Now.AddSeconds(seconds)
         Do Until condition()
