@@ -487,8 +487,10 @@ Public Class Form1
 
                 ' Unit byte 0 selects °C and 1 selects °F. Other values leave cmbUnit unchanged.
                 ' Setting SelectedIndex fires SelectedIndexChanged only when the index actually
-                ' changes.
-                If unit = 0 Then
+                ' changes. While a user's pick waits to be written, the combo keeps the pick.
+                If flag_writeUnit = True Then
+
+                ElseIf unit = 0 Then
                     cmbUnit.SelectedIndex = 0
 
                 ElseIf unit = 1 Then
@@ -1052,12 +1054,16 @@ Public Class Form1
             Dim upperLimit As Double
             Dim lowerLimit As Double
             Dim sensorSpan As Double
+            Dim lowRange As Double
+            Dim highRange As Double
 
             lowerLimit = txtLowerLimit.Text
             upperLimit = txtHigherLimit.Text
 
             sensorSpan = upperLimit - lowerLimit
             minimumSpan = lblMinRange.Text
+            lowRange = Val(lblRange1.Text)
+            highRange = Val(lblRange2.Text)
             If cmbUnit.SelectedIndex = 1 Then
                 ' 0.5556 is used for 5/9, so °F values come back to °C with a small error.
                 ' Example: −148 °F → −100.008, which becomes 170 after the +270 and CInt.
@@ -1066,11 +1072,15 @@ Public Class Form1
                 ' The minimum span is converted like a temperature, the reverse of how the sensor
                 ' table makes its °F value (100 → 212 and back to about 100).
                 minimumSpan = (minimumSpan - 32) * 0.5556
+                ' The sensor range labels show °F as well and are converted the same way, so every
+                ' check below compares °C with °C.
+                lowRange = (lowRange - 32) * 0.5556
+                highRange = (highRange - 32) * 0.5556
                 sensorSpan = upperLimit - lowerLimit
             End If
 
 
-            If upperLimit > Val(lblRange2.Text) Then
+            If upperLimit > highRange Then
                 MsgBox("Higher Limit Should Be Smaller Than Highest Range  ")
             End If
 
@@ -1078,18 +1088,18 @@ Public Class Form1
                 MsgBox("The Difference Between Lower And Higher limit Must Be Equal to the Minimum Span ")
             End If
 
-            If lowerLimit < Val(lblRange1.Text) Then
+            If lowerLimit < lowRange Then
                 MsgBox("Lower limit Should Be Greater Than Lowest Range  ")
             End If
-            If lowerLimit > Val(lblRange2.Text) Then
+            If lowerLimit > highRange Then
                 MsgBox("Higher limit Should Be Samller Than Higher Range  ")
             End If
 
             ' These two empty branches keep the frame unsent when any check fails. The Else branch
             ' runs only when every range check above passes.
-            If lowerLimit < Val(lblRange1.Text) Or lowerLimit > Val(lblRange2.Text) Or sensorSpan < Val(lblMinRange.Text) Then
+            If lowerLimit < lowRange Or lowerLimit > highRange Or sensorSpan < minimumSpan Then
 
-            ElseIf upperLimit > Val(lblRange2.Text) Or sensorSpan < Val(lblMinRange.Text) Or lowerLimit < Val(lblRange1.Text) Then
+            ElseIf upperLimit > highRange Or sensorSpan < minimumSpan Or lowerLimit < lowRange Then
 
 
             Else
@@ -1255,7 +1265,7 @@ Public Class Form1
 
 
             If cmbUnit.SelectedIndex = 1 Then
-                If txtZeroOffsetInDegree.Text <= 54.86 And txtZeroOffsetInDegree.Text > 8.96 Then
+                If txtZeroOffsetInDegree.Text <= 54.86 And txtZeroOffsetInDegree.Text >= 8.96 Then
 
                     zeroOffsetInDegInt2 = Val(txtZeroOffsetInDegree.Text)
                     voltWhileZeroOffsetDeg = (zeroOffsetInDegInt2 - 32) / 1.8

@@ -1,10 +1,12 @@
+Imports System.Reflection
 Imports System.Threading
 
 ' Every test that connects shares one serial port name, so no two may run at once.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Shows Form1 as the program does and waits on it while pumping its messages.
+''' Shows Form1 as the program does, acts on it as a user would and waits on it while pumping its
+''' messages.
 ''' </summary>
 Public Module FormHarness
 
@@ -31,6 +33,33 @@ Public Module FormHarness
             Application.DoEvents()
             Thread.Sleep(20)
         Loop
+    End Sub
+
+    ''' <summary>
+    ''' A user's pick: the index changes, then SelectionChangeCommitted fires, in that order.
+    ''' </summary>
+    Public Sub UserPicks(combo As ComboBox, index As Integer)
+        combo.SelectedIndex = index
+        Raise(combo, GetType(ComboBox), "OnSelectionChangeCommitted")
+    End Sub
+
+    ''' <summary>
+    ''' A user types into the box and leaves it, so it is validated.
+    ''' </summary>
+    Public Sub UserEnters(box As TextBox, text As String)
+        box.Text = text
+        Raise(box, GetType(Control), "OnValidated")
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the button through its Click event, as PerformClick does, but for a hidden one too.
+    ''' </summary>
+    Public Sub Click(button As Button)
+        Raise(button, GetType(Control), "OnClick")
+    End Sub
+
+    Private Sub Raise(control As Control, owner As Type, onEvent As String)
+        owner.GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
     End Sub
 
     ''' <summary>
