@@ -140,7 +140,8 @@ Public Class Form1
     ''' <summary>
     ''' The defaults are loaded for the chosen type: limits and sensor range in °C, with °F values
     ''' from C × 1.8 + 32 (−100 → −148, 760 → 1400). The minimum span goes through the same formula
-    ''' (100 → 212, 400 → 752, 40 → 104). flag_read is held false while the boxes change.
+    ''' (100 → 212, 400 → 752, 40 → 104). flag_read is set false and left for the read or pick
+    ''' that changed the type to set back, so polling stays off while that read goes on.
     ''' </summary>
     Private Sub cmbSensorType_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cmbSensorType.SelectedIndexChanged
         flag_read = False
@@ -342,7 +343,6 @@ Public Class Form1
 
 
         End Select
-        flag_read = True
     End Sub
 
     Private Sub ExitToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles ExitToolStripMenuItem1.Click

@@ -2,9 +2,8 @@ Public Class ConnectTests
 
     <Fact>
     Public Sub TheFormFindsTheTransmitterAndShowsItsSettings()
-        Using device As New TransmitterStandIn("--type 1 --unit 0 --lower -100 --higher 1370 --offset 1.5 --serial 261 --name Probe7 --version V2.1")
-            Dim form = ShowConnectedForm()
-            Try
+        OnConnectedForm("--type 1 --unit 0 --lower -100 --higher 1370 --offset 1.5 --serial 261 --name Probe7 --version V2.1",
+            Sub(form, device, messages)
                 Assert.Equal(Color.Green, form.BtnOn.BackColor)
                 Assert.Equal("Probe7", form.lblDevName.Text)
                 Assert.Equal("V2.1", form.lblVersion.Text)
@@ -17,10 +16,7 @@ Public Class ConnectTests
                 Assert.Equal("1370", form.lblRange2.Text)
                 Assert.Equal("100", form.lblMinRange.Text)
                 Assert.Equal("1.5", form.txtZeroOffsetInDegree.Text)
-            Finally
-                CloseForm(form)
-            End Try
-        End Using
+            End Sub)
     End Sub
 
 End Class

@@ -18,13 +18,20 @@ Public Module FormHarness
     End Function
 
     ''' <summary>
-    ''' Shows the form and waits until BW1 has found the transmitter and read its settings.
+    ''' Starts the transmitter stand-in with the given settings, shows the form, waits until BW1 has
+    ''' found the transmitter and read its settings, runs the job on it and closes it again.
     ''' </summary>
-    Public Function ShowConnectedForm() As Form1
-        Dim form = ShowForm()
-        WaitUntil(Function() form.flag_Start AndAlso form.BtnOn.Text = "On", 20, "Port Status is On")
-        Return form
-    End Function
+    Public Sub OnConnectedForm(settings As String, job As Action(Of Form1, TransmitterStandIn, MessageCloser))
+        Using device As New TransmitterStandIn(settings), messages As New MessageCloser()
+            Dim form = ShowForm()
+            Try
+                WaitUntil(Function() form.flag_Start AndAlso form.BtnOn.Text = "On", 20, "Port Status is On")
+                job(form, device, messages)
+            Finally
+                CloseForm(form)
+            End Try
+        End Using
+    End Sub
 
     Public Sub WaitUntil(condition As Func(Of Boolean), seconds As Integer, what As String)
         Dim deadline = DateTime.Now.AddSeconds(seconds)
