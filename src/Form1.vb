@@ -24,6 +24,7 @@ Public Class Form1
     Public flag_writeZeroOffsetInDegree As Boolean = False
     Public flag_writeSerialNo As Boolean = False
     Public flag_Start As Boolean
+    Dim flag_scan As Boolean
 
     Public flag_read As Boolean
 
@@ -68,9 +69,15 @@ Public Class Form1
         ' Check if the serial port can be opened and handled
 
         Dim message As String = ""
+        ' A read routine that fails calls Open to rescan. While a scan is under way such a call
+        ' returns at once, so a port that answers the probe but not a read cannot recurse for ever.
+        If flag_scan = True Then
+            Return False
+        End If
         ' The parameter is replaced by a fresh enumeration, so ports attached after start-up are
         ' found on the next call.
         ports = SerialPort.GetPortNames()
+        flag_scan = True
         For Each port In ports
             Try
                 If sp.IsOpen Then
@@ -125,6 +132,7 @@ Public Class Form1
             End Try
 
         Next
+        flag_scan = False
         Return False
     End Function
 

@@ -7,6 +7,7 @@ src/Form1.vb sends:
   {1, 1} and {1, 14}     device name and version: two header bytes, the text, a NUL byte
   {1, cmd, 1}            read: {1, cmd, 1, data...}
   {1, cmd, 0, data...}   write: stored, echoed, and printed as "write CMD DATA..."
+With --echo it sends every byte straight back instead, as a looped-back port does.
 """
 import argparse
 import os
@@ -31,6 +32,7 @@ def main():
     parser.add_argument('--higher', type=int, default=1370, help='higher limit, degC')
     parser.add_argument('--offset', type=float, default=0.0, help='zero offset, degC')
     parser.add_argument('--serial', type=int, default=1)
+    parser.add_argument('--echo', action='store_true', help='send every byte back, as a loopback does')
     args = parser.parse_args()
 
     lower, higher = args.lower + 270, args.higher + 270
@@ -51,16 +53,19 @@ def main():
     signal.signal(signal.SIGTERM, lambda *_: sys.exit(0))
     print('ready', args.port, flush=True)
     try:
-        serve(master, settings, texts)
+        serve(master, settings, texts, args.echo)
     finally:
         os.unlink(args.port)
 
 
-def serve(master, settings, texts):
+def serve(master, settings, texts, echo):
     received = bytearray()
     while True:
         select.select([master], [], [])
         received += os.read(master, 1024)
+        if echo:
+            os.write(master, received)
+            received.clear()
         while received:
             if received[0] != 1:
                 del received[0]

@@ -19,4 +19,17 @@ Public Class ConnectTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A looped-back port answers the probe with the probe itself, and each read with a reply too
+    ''' short to hold the setting. The scan still ends, taking the port as the transmitter.
+    ''' </summary>
+    <Fact>
+    Public Sub TheScanOfALoopedBackPortEnds()
+        OnConnectedForm("--echo",
+            Sub(form, device, messages)
+                Assert.Equal("On", form.BtnOn.Text)
+                Assert.True(form.BW1.IsBusy)
+            End Sub)
+    End Sub
+
 End Class
