@@ -1056,7 +1056,8 @@ Public Class Form1
         sp.DiscardOutBuffer()
 
 
-        If txtLowerLimit.Text <> "" And txtHigherLimit.Text <> "" Then
+        ' Limits that are empty or not a number are not sent.
+        If IsNumeric(txtLowerLimit.Text) And IsNumeric(txtHigherLimit.Text) Then
 
             Dim minimumSpan As Double
             Dim upperLimit As Double

@@ -41,7 +41,8 @@ Public Class ConfigurationTests
 
     ''' <summary>
     ''' Limits entered in °F are judged as their °C equivalents are: a pair inside the sensor range
-    ''' and the minimum span is sent and read back; a lower limit below the range is refused.
+    ''' and the minimum span is sent and read back; a lower limit below the range is refused; text
+    ''' that is not a number sends nothing.
     ''' </summary>
     <Fact>
     Public Sub LimitsAreCheckedThenSentAndReadBack()
@@ -56,6 +57,11 @@ Public Class ConfigurationTests
                 UserEnters(form.txtLowerLimit, "-300")
                 WaitUntil(Function() Not form.flag_writeMinRange, 10, "the limits are checked")
                 Assert.Equal({"Lower limit Should Be Greater Than Lowest Range  "}, messages.Messages)
+                Assert.Single(device.Writes())
+
+                UserEnters(form.txtLowerLimit, "abc")
+                WaitUntil(Function() Not form.flag_writeMinRange, 10, "the limits are checked")
+                Assert.Single(messages.Messages)
                 Assert.Single(device.Writes())
             End Sub)
     End Sub
