@@ -1488,12 +1488,13 @@ Public Class Form1
 
     ''' <summary>
     ''' This runs on BW1, not on Timer1. It scans for the device, then polls the unit while
-    ''' flag_read is set and carries out any write whose flag an edit has raised. The GoTo restarts
-    ''' the scan whenever the loop ends.
+    ''' flag_read is set and carries out any write whose flag an edit has raised. Each write reads
+    ''' the boxes, may show a message and reads back, so it runs on the UI thread through Invoke.
+    ''' The GoTo restarts the scan whenever the loop ends.
     ''' </summary>
     Private Sub Timer1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BW1.DoWork
 40:
-        ' The worker calls the same routines that set control text. With this check off, those
+        ' The scan and the unit poll set control text from this thread. With this check off, those
         ' calls do not throw InvalidOperationException from the non-UI thread.
         CheckForIllegalCrossThreadCalls = False
 
@@ -1514,25 +1515,25 @@ Public Class Form1
                     ' A type change has already filled in that type's default limits through
                     ' SelectedIndexChanged. WriteSubRange sends them so the device range matches
                     ' the new type.
-                    WriteSensorType()
-                    WriteSubRange()
+                    Invoke(New MethodInvoker(AddressOf WriteSensorType))
+                    Invoke(New MethodInvoker(AddressOf WriteSubRange))
                 End If
 
                 If flag_writeUnit = True Then
-                    WriteUnit()
+                    Invoke(New MethodInvoker(AddressOf WriteUnit))
 
                 End If
 
                 If flag_writeMaxRange = True Then
-                    WriteSubRange()
+                    Invoke(New MethodInvoker(AddressOf WriteSubRange))
 
                 End If
                 If flag_writeMinRange = True Then
-                    WriteSubRange()
+                    Invoke(New MethodInvoker(AddressOf WriteSubRange))
                 End If
 
                 If flag_writeZeroOffsetInDegree = True Then
-                    Write_ZeroOffsetInDegree()
+                    Invoke(New MethodInvoker(AddressOf Write_ZeroOffsetInDegree))
                 End If
 
                 If sp.IsOpen = False Then

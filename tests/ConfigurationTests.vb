@@ -41,18 +41,21 @@ Public Class ConfigurationTests
 
     ''' <summary>
     ''' Limits entered in °F are judged as their °C equivalents are: a pair inside the sensor range
-    ''' and the minimum span is sent and read back; a lower limit below the range is refused; text
-    ''' that is not a number sends nothing.
+    ''' and the minimum span is sent and read back on the form's own thread; a lower limit below the
+    ''' range is refused; text that is not a number sends nothing.
     ''' </summary>
     <Fact>
     Public Sub LimitsAreCheckedThenSentAndReadBack()
         OnConnectedForm("--type 1 --unit 1 --lower -100 --higher 1370",
             Sub(form, device, messages)
+                Dim fromOtherThread = True
+                AddHandler form.txtHigherLimit.TextChanged, Sub() fromOtherThread = form.InvokeRequired
                 form.txtHigherLimit.Text = "300"
                 UserEnters(form.txtLowerLimit, "32")
                 WaitUntil(Function() Not form.flag_writeMinRange, 10, "the limits are written")
                 Assert.Equal({"32 1 14 1 163"}, device.Writes())
                 Assert.Equal("300.2", form.txtHigherLimit.Text)
+                Assert.False(fromOtherThread)
 
                 UserEnters(form.txtLowerLimit, "-300")
                 WaitUntil(Function() Not form.flag_writeMinRange, 10, "the limits are checked")

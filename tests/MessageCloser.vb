@@ -2,8 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers the form's message boxes, which are modal, from a timer on the test's thread, and
-''' keeps their texts. Under Mono a message box is a form of type MessageBoxForm; a box that BW1
-''' shows runs on BW1's thread, so it is closed on the thread that owns it.
+''' keeps their texts. Under Mono a message box is a form of type MessageBoxForm, closed once its
+''' own message loop runs.
 ''' </summary>
 Public Class MessageCloser
     Implements IDisposable
