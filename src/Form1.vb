@@ -1308,7 +1308,8 @@ Public Class Form1
 
             ElseIf cmbUnit.SelectedIndex = 0 Then
                 ' VB converts the text to Double for these comparisons. Text that is not a number
-                ' throws, ends in the Catch below, and the flag is still cleared afterwards.
+                ' throws, ends in the Catch below, which shows why, and the flag is still cleared
+                ' afterwards.
                 If txtZeroOffsetInDegree.Text >= -12.8 And txtZeroOffsetInDegree.Text <= 12.7 Then
 
                     ' °C entry → device byte: value × 10 + 128. Example: 1.5 → 143. Math.Round
@@ -1349,6 +1350,7 @@ Public Class Form1
             Debug.Print(ex.Message)
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
         flag_writeZeroOffsetInDegree = False

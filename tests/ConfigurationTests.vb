@@ -71,7 +71,7 @@ Public Class ConfigurationTests
 
     ''' <summary>
     ''' In °C an offset inside −12.8 to 12.7 is sent as value × 10 + 128 and read back; one outside
-    ''' brings the range message; text that is not a number sends nothing.
+    ''' brings the range message; text that is not a number sends nothing and brings the error.
     ''' </summary>
     <Fact>
     Public Sub ZeroOffsetIsCheckedThenSentAndReadBack()
@@ -89,7 +89,7 @@ Public Class ConfigurationTests
                 UserEnters(form.txtZeroOffsetInDegree, "abc")
                 WaitUntil(Function() Not form.flag_writeZeroOffsetInDegree, 10, "the offset is checked")
                 Assert.Single(device.Writes())
-                Assert.Single(messages.Messages)
+                Assert.Equal(2, messages.Messages.Count)
             End Sub)
     End Sub
 
