@@ -5,7 +5,7 @@ Imports System.IO.Ports
 Public Class Form1
     Dim portName
     ''' <summary>
-    ''' The UI event handlers raise these flags and the worker loop in Timer1_DoWork reads them.
+    ''' The UI event handlers raise these flags and the worker loop in BW1_DoWork reads them.
     ''' Each write routine clears its own flag when it finishes.
     ''' </summary>
     Public flag_writeSensorType As Boolean = False
@@ -1489,12 +1489,12 @@ Public Class Form1
 
 
     ''' <summary>
-    ''' This runs on BW1, not on Timer1. It scans for the device, then polls the unit while
-    ''' flag_read is set and carries out any write whose flag an edit has raised. Each write reads
-    ''' the boxes, may show a message and reads back, so it runs on the UI thread through Invoke.
-    ''' The GoTo restarts the scan whenever the loop ends.
+    ''' It scans for the device, then polls the unit while flag_read is set and carries out any
+    ''' write whose flag an edit has raised. Each write reads the boxes, may show a message and
+    ''' reads back, so it runs on the UI thread through Invoke. The GoTo restarts the scan whenever
+    ''' the loop ends.
     ''' </summary>
-    Private Sub Timer1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BW1.DoWork
+    Private Sub BW1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BW1.DoWork
 40:
         ' The scan and the unit poll set control text from this thread. With this check off, those
         ' calls do not throw InvalidOperationException from the non-UI thread.
@@ -1561,10 +1561,9 @@ Public Class Form1
 
 
     ''' <summary>
-    ''' This handles Validated, not TextChanged, so a write is queued once when focus leaves the box
-    ''' rather than on every keystroke.
+    ''' A write is queued once when focus leaves the box rather than on every keystroke.
     ''' </summary>
-    Private Sub txtZeroOffsetInDegree_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtZeroOffsetInDegree.Validated
+    Private Sub txtZeroOffsetInDegree_Validated(sender As System.Object, e As System.EventArgs) Handles txtZeroOffsetInDegree.Validated
         flag_writeZeroOffsetInDegree = True
         flag_read = False
 
@@ -1588,15 +1587,15 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Validated as well. WriteSubRange sends both limits, whichever box raised the flag.
+    ''' WriteSubRange sends both limits, whichever box raised the flag.
     ''' </summary>
-    Private Sub txtLowerLimit_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtLowerLimit.Validated
+    Private Sub txtLowerLimit_Validated(sender As System.Object, e As System.EventArgs) Handles txtLowerLimit.Validated
         flag_writeMinRange = True
         flag_read = False
 
     End Sub
 
-    Private Sub txtHigherLimit_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtHigherLimit.Validated
+    Private Sub txtHigherLimit_Validated(sender As System.Object, e As System.EventArgs) Handles txtHigherLimit.Validated
         flag_writeMaxRange = True
         flag_read = False
 
@@ -1661,7 +1660,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button2_Click11(sender As System.Object, e As System.EventArgs)
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
 
         Dim Searcher As New ManagementObjectSearcher("Select * from WIN32_pnpSignedDriver")
         For Each device As ManagementObject In Searcher.Get
@@ -1754,15 +1753,15 @@ Public Class Form1
     End Sub
 
 
-    Private Sub txtLowerLimit_TextChanged_1(sender As System.Object, e As System.EventArgs) Handles txtLowerLimit.TextChanged
+    Private Sub txtLowerLimit_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtLowerLimit.TextChanged
 
     End Sub
 
-    Private Sub txtHigherLimit_TextChanged_1(sender As System.Object, e As System.EventArgs) Handles txtHigherLimit.TextChanged
+    Private Sub txtHigherLimit_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtHigherLimit.TextChanged
 
     End Sub
 
-    Private Sub txtZeroOffsetInDegree_TextChanged_1(sender As System.Object, e As System.EventArgs) Handles txtZeroOffsetInDegree.TextChanged
+    Private Sub txtZeroOffsetInDegree_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtZeroOffsetInDegree.TextChanged
 
     End Sub
 
