@@ -114,7 +114,7 @@ Public Class Form1
                         ReaddataMinMax()
                         ReadDeviceName()
                         ReadVersion()
-                        Read4mACurrentNew()
+                        ReadZeroOffsetInDegree()
                         ReadSerialNo()
                         flag_Start = True
                         flag_read = True
@@ -583,7 +583,7 @@ Public Class Form1
         End Try
 
     End Sub
-    Public Sub Read4mACurrentNew()
+    Public Sub ReadZeroOffsetInDegree()
         Dim zeroOffValByte As Byte  'value in byte
         Dim sendByte() As Byte
         Dim readByte() As Byte
@@ -995,7 +995,7 @@ Public Class Form1
 
         ReadDeviceName()
         ReadVersion()
-        Read4mACurrentNew()
+        ReadZeroOffsetInDegree()
         ReadSerialNo()
 
         MsgBox("Read From Transmitter")
@@ -1299,11 +1299,11 @@ Public Class Form1
                         ReDim readByte(bytesToRead)
                         sp.Read(readByte, 0, bytesToRead)
                         Thread.Sleep(100)
-                        Read4mACurrentNew()
+                        ReadZeroOffsetInDegree()
                     End If
                 Else
                     MsgBox("The Zero offset voltage value Should be in 8.96 to 54.86 Range")
-                    Read4mACurrentNew()
+                    ReadZeroOffsetInDegree()
                 End If
 
             ElseIf cmbUnit.SelectedIndex = 0 Then
@@ -1333,12 +1333,12 @@ Public Class Form1
                         Thread.Sleep(100)
 
 
-                        Read4mACurrentNew()
+                        ReadZeroOffsetInDegree()
 
                     End If
                 Else
                     MsgBox("The Zero offset voltage value Should be in -12.8 to 12.7 Range")
-                    Read4mACurrentNew()
+                    ReadZeroOffsetInDegree()
                 End If
 
             End If
@@ -1356,7 +1356,7 @@ Public Class Form1
         flag_writeZeroOffsetInDegree = False
 
     End Function
-    Private Sub WriteZeroOfffsetInDeg()
+    Private Sub WriteZeroOffsetInDeg()
 
         sp.DiscardInBuffer()
         sp.DiscardOutBuffer()
@@ -1722,7 +1722,7 @@ Public Class Form1
 
                 ReaddataMinMax()
 
-                Read4mACurrentNew()
+                ReadZeroOffsetInDegree()
                 ReadSerialNo()
 
 
