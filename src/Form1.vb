@@ -359,18 +359,13 @@ Public Class Form1
     End Sub
 
     Public Sub ReaddataMinMax()
-        Dim Response As String = ""
-        Dim Message As String = ""
-        Dim [String] As String = ""
-
-
         Dim sendByte() As Byte
-        Dim LByte_ As String
-        Dim HByte_ As String
-        Dim LByte, HByte As String
+        Dim lowerHighByte As String
+        Dim lowerLowByte As String
+        Dim higherHighByte, higherLowByte As String
         Dim readByte() As Byte
-        Dim LowbyteB As String
-        Dim HighbyteB As String
+        Dim lowerValue As String
+        Dim higherValue As String
         Dim bytesToRead As Integer
         Try
 
@@ -400,48 +395,48 @@ Public Class Form1
                 ' hold the higher limit the same way. Each index needs a reply of at least 7
                 ' bytes. A shorter reply throws here and ends in the Catch, which rescans the
                 ' ports.
-                LByte_ = Convert.ToString(Hex(readByte(3)))
-                HByte_ = Convert.ToString(Hex(readByte(4)))
+                lowerHighByte = Hex(readByte(3))
+                lowerLowByte = Hex(readByte(4))
 
-                LByte = Convert.ToString(Hex(readByte(5)))
-                HByte = Convert.ToString(Hex(readByte(6)))
+                higherHighByte = Hex(readByte(5))
+                higherLowByte = Hex(readByte(6))
 
                 ' Each byte is padded to two hex digits so the joined string keeps each byte in
                 ' its place. Without this, 0x01 and 0x05 would join as "15" = 21 instead of "0105"
                 ' = 261.
-                If LByte_.Length = 1 Then
-                    LByte_ = "0" + LByte_
+                If lowerHighByte.Length = 1 Then
+                    lowerHighByte = "0" + lowerHighByte
                 End If
-                If HByte_.Length = 1 Then
-                    HByte_ = "0" + HByte_
+                If lowerLowByte.Length = 1 Then
+                    lowerLowByte = "0" + lowerLowByte
                 End If
-                If LByte.Length = 1 Then
-                    LByte = "0" + LByte
+                If higherHighByte.Length = 1 Then
+                    higherHighByte = "0" + higherHighByte
                 End If
-                If HByte.Length = 1 Then
-                    HByte = "0" + HByte
+                If higherLowByte.Length = 1 Then
+                    higherLowByte = "0" + higherLowByte
                 End If
 
-                LowbyteB = LByte_ + HByte_
-                LowbyteB = ConvertHexadecimalToDecimal(LowbyteB)
-                HighbyteB = LByte + HByte
-                HighbyteB = ConvertHexadecimalToDecimal(HighbyteB)
+                lowerValue = lowerHighByte + lowerLowByte
+                lowerValue = ConvertHexadecimalToDecimal(lowerValue)
+                higherValue = higherHighByte + higherLowByte
+                higherValue = ConvertHexadecimalToDecimal(higherValue)
 
                 ' The device value minus 270 gives °C. Example: "0668" → 1640 → 1370. The °C
                 ' results are kept in lowerLimit and higherLimit because the unit switch converts
                 ' from them.
-                txtLowerLimit.Text = LowbyteB - 270
-                txtHigherLimit.Text = HighbyteB - 270
-                lowerLimit = LowbyteB - 270
-                higherLimit = HighbyteB - 270
+                txtLowerLimit.Text = lowerValue - 270
+                txtHigherLimit.Text = higherValue - 270
+                lowerLimit = lowerValue - 270
+                higherLimit = higherValue - 270
 
                 If cmbUnit.SelectedIndex = 0 Then
 
-                    txtLowerLimit.Text = LowbyteB - 270
-                    txtHigherLimit.Text = HighbyteB - 270
+                    txtLowerLimit.Text = lowerValue - 270
+                    txtHigherLimit.Text = higherValue - 270
                 Else
-                    txtLowerLimit.Text = ((LowbyteB - 270) * 1.8) + 32
-                    txtHigherLimit.Text = ((HighbyteB - 270) * 1.8) + 32
+                    txtLowerLimit.Text = ((lowerValue - 270) * 1.8) + 32
+                    txtHigherLimit.Text = ((higherValue - 270) * 1.8) + 32
                 End If
                 If Not cmbUnit.SelectedItem = Nothing Then
                     lblUnit1.Text = cmbUnit.SelectedItem.ToString
