@@ -68,7 +68,6 @@ Public Class Form1
     Public Function Open(ports As String()) As Boolean
         ' Check if the serial port can be opened and handled
 
-        Dim message As String = ""
         ' A read routine that fails calls Open to rescan. While a scan is under way such a call
         ' returns at once, so a port that answers the probe but not a read cannot recurse for ever.
         If flag_scan = True Then
@@ -101,8 +100,8 @@ Public Class Form1
                 If sp.IsOpen = True Then
                     ' The port counts as a transmitter only if something arrives within 100 ms of
                     ' the probe. The first port that answers ends the scan and stays open in sp.
-                    Dim x As Integer = ReadFromTransmitter()
-                    If x > 0 Then
+                    Dim bytesReceived As Integer = ReadFromTransmitter()
+                    If bytesReceived > 0 Then
                         BtnOn.BackColor = Color.Green
                         BtnOn.Text = "On"
                         ' Sensor type is read before the limits because a type change refills the
@@ -684,9 +683,7 @@ Public Class Form1
     Public Sub ReadDeviceName()
 
 
-        Dim Response As String = ""
-        Dim Message As String = ""
-        Dim [String] As String = ""
+        Dim reply As String = ""
 
 
         Dim sendByte() As Byte
@@ -699,9 +696,9 @@ Public Class Form1
             If sp.IsOpen Then
 
                 sp.Write(sendByte, 0, sendByte.Length)
-                [String] = sp.ReadLine
+                reply = sp.ReadLine
                 ' Mid is 1-based, so the name is taken from the third character on.
-                lblDevName.Text = Mid([String], 3)
+                lblDevName.Text = Mid(reply, 3)
             End If
             sp.DiscardInBuffer()
             sp.DiscardOutBuffer()
@@ -719,9 +716,7 @@ Public Class Form1
     Public Sub ReadVersion()
 
 
-        Dim Response As String = ""
-        Dim Message As String = ""
-        Dim [String] As String = ""
+        Dim reply As String = ""
 
 
         Dim sendByte() As Byte
@@ -734,8 +729,8 @@ Public Class Form1
             If sp.IsOpen Then
 
                 sp.Write(sendByte, 0, sendByte.Length)
-                [String] = sp.ReadLine
-                lblVersion.Text = Mid([String], 3)
+                reply = sp.ReadLine
+                lblVersion.Text = Mid(reply, 3)
             End If
             sp.DiscardInBuffer()
             sp.DiscardOutBuffer()
@@ -751,11 +746,6 @@ Public Class Form1
     End Sub
 
     Public Sub ReadSensorType()
-
-        Dim Response As String = ""
-        Dim Message As String = ""
-        Dim [String] As String = ""
-
 
         Dim sendByte() As Byte
         Dim readByte() As Byte
