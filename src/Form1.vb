@@ -523,7 +523,7 @@ Public Class Form1
         Dim bytesToRead As Integer
         Dim SrNo As Integer
         Dim LByte As String
-        Dim HByte
+        Dim srNoHex
 
         Try
 
@@ -556,9 +556,9 @@ Public Class Form1
                 Else
                     LByte = Hex(readByte(4))
                 End If
-                HByte = Hex(readByte(3)) + LByte
+                srNoHex = Hex(readByte(3)) + LByte
 
-                SrNo = ConvertHexadecimalToDecimal(HByte)
+                SrNo = ConvertHexadecimalToDecimal(srNoHex)
                 lblSrNo.Text = SrNo
 
 
@@ -640,7 +640,6 @@ Public Class Form1
     End Sub
     Public Sub ReadZeroOffsetVoltage()
         Dim ZeroOffValByte As Integer
-        Dim ZeroOffValDeg As Integer  'value in degree
         Dim sendByte() As Byte
         Dim readByte() As Byte
         Dim bytesToRead As Integer
@@ -664,8 +663,7 @@ Public Class Form1
                 ReDim readByte(bytesToRead)
                 sp.Read(readByte, 0, bytesToRead)
                 ZeroOffValByte = Hex(readByte(3))
-                ZeroOffValDeg = ZeroOffValByte
-                txtZeroOffsetInDegree.Text = ZeroOffValDeg
+                txtZeroOffsetInDegree.Text = ZeroOffValByte
             End If
             sp.DiscardInBuffer()
             sp.DiscardOutBuffer()
@@ -861,21 +859,16 @@ Public Class Form1
     ''' 6·16 + 8 = 1640. A character HexToNo does not know counts as 0. The result is returned as a
     ''' string.
     ''' </summary>
-    Function ConvertHexadecimalToDecimal(ByVal BinVal As String) As String
-        Dim Str, i As Integer
+    Function ConvertHexadecimalToDecimal(ByVal HexVal As String) As String
+        Dim length, i As Integer
         Dim Dec As Double
         Dim digit As Double
-        Str = Len(BinVal)
-        For i = 0 To Str - 1
-            digit = HexToNo(Mid(BinVal, Str - i, 1))
+        length = Len(HexVal)
+        For i = 0 To length - 1
+            digit = HexToNo(Mid(HexVal, length - i, 1))
             Dec = Dec + digit * Math.Pow(16, i)
         Next i
-        ConvertHexadecimalToDecimal = CStr(Dec)
-        Dec = 0
-        digit = 0
-        i = 0
-        Str = 0
-        Return ConvertHexadecimalToDecimal
+        Return CStr(Dec)
     End Function
 
     ''' <summary>
@@ -1348,7 +1341,6 @@ Public Class Form1
 
         Dim sendByte() As Byte
         Dim offsetVoltage As Double
-        Dim bytesToRead As Integer
         ' Val reads only the leading number, so text that is not a number gives 0 and passes the
         ' range check.
         offsetVoltage = Val(txtZeroOffsetInDegree.Text)
@@ -1368,8 +1360,6 @@ Public Class Form1
                     sp.Write(sendByte, 0, sendByte.Length)
 
                     Thread.Sleep(100)
-
-                    bytesToRead = 4
 
                     Thread.Sleep(100)
                     ReadZeroOffsetVoltage()
