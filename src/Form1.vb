@@ -1091,16 +1091,16 @@ Public Class Form1
 
             Else
 
-                Dim z As Integer
-                Dim cmp1 As Integer
+                Dim lowerLimitInt As Integer
+                Dim upperLimitInt As Integer
                 ' Limits go to the device with 270 added, so the lowest shown limit (−270 for TC
                 ' N) becomes 0. ReaddataMinMax subtracts the same 270, so the two must change
                 ' together. Example: −100 °C is sent as 170, and 1370 °C as 1640.
                 lowerLimit = lowerLimit + 270
                 upperLimit = upperLimit + 270
 
-                z = CInt(lowerLimit)
-                cmp1 = CInt(upperLimit)
+                lowerLimitInt = CInt(lowerLimit)
+                upperLimitInt = CInt(upperLimit)
                 Dim sendByte() As Byte
                 ' Bytes 3 to 6 are only placeholders. The four assignments below overwrite them,
                 ' so the frame is always 7 bytes long.
@@ -1108,8 +1108,8 @@ Public Class Form1
 
                 Dim higherLimitByte() As Byte
                 Dim lowerLimitByte() As Byte
-                lowerLimitByte = BitConverter.GetBytes(z)
-                higherLimitByte = BitConverter.GetBytes(cmp1)
+                lowerLimitByte = BitConverter.GetBytes(lowerLimitInt)
+                higherLimitByte = BitConverter.GetBytes(upperLimitInt)
 
                 ' The frame carries each limit high byte first. BitConverter fills index 0 with
                 ' the low byte on a little-endian machine, so index 1 goes out first. Example:
@@ -1236,12 +1236,10 @@ Public Class Form1
 
         Dim sendByte() As Byte
         Dim readByte() As Byte
-        Dim voltWhileZeroOffsetDeg As Double
-        Dim voltWhileZeroOffsetDegInt As Integer
-        Dim ZeroOffsetInDeg As Byte
+        Dim zeroOffsetInCelsius As Double
+        Dim zeroOffsetCode As Integer
 
         Dim zeroOffsetInDegInt2 As Double
-        Dim zeroOffsetInDegByte As Byte
         Dim bytesToRead As Integer
 
 
@@ -1255,15 +1253,14 @@ Public Class Form1
                 If txtZeroOffsetInDegree.Text <= 54.86 And txtZeroOffsetInDegree.Text >= 8.96 Then
 
                     zeroOffsetInDegInt2 = Val(txtZeroOffsetInDegree.Text)
-                    voltWhileZeroOffsetDeg = (zeroOffsetInDegInt2 - 32) / 1.8
+                    zeroOffsetInCelsius = (zeroOffsetInDegInt2 - 32) / 1.8
 
                     ' °F entry → device byte: (F − 32) / 1.8 × 10 + 128. Example: 50 °F → 10 °C →
                     ' 228. Across 8.96 to 54.86 the result stays within 0 to 255, so it fits the
                     ' Byte frame. CInt rounds halves to even.
-                    voltWhileZeroOffsetDegInt = CInt((voltWhileZeroOffsetDeg * 10) + 128)
-                    ZeroOffsetInDeg = voltWhileZeroOffsetDegInt
+                    zeroOffsetCode = CInt((zeroOffsetInCelsius * 10) + 128)
 
-                    sendByte = {1, 40, 0, (voltWhileZeroOffsetDegInt)}
+                    sendByte = {1, 40, 0, (zeroOffsetCode)}
                     If sp.IsOpen Then
 
                         sp.Write(sendByte, 0, sendByte.Length)
@@ -1293,8 +1290,6 @@ Public Class Form1
                     ' °C entry → device byte: value × 10 + 128. Example: 1.5 → 143. Math.Round
                     ' below rounds halves to even, so 0.05 gives 128.
                     zeroOffsetInDegInt2 = (txtZeroOffsetInDegree.Text * 10) + 128
-
-                    zeroOffsetInDegByte = zeroOffsetInDegInt2
 
                     sendByte = {1, 40, 0, (Math.Round(zeroOffsetInDegInt2))}
 
