@@ -1414,42 +1414,32 @@ Public Class Form1
     Private Sub cmbUnit_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbUnit.SelectedIndexChanged
         flag_read = False
         If cmbUnit.Items.Count > 0 Then
-            Dim lowerLimit2, HigherLimit2, minRange2, rangeMin2, rangeMax2 As String
-            Dim zeroOffsetinDegree2 As Double
-            lowerLimit2 = lowerLimit
-            HigherLimit2 = higherLimit
-            rangeMin2 = lowestRange
-            rangeMax2 = highestRange
-            minRange2 = MinimumRange
-            zeroOffsetinDegree2 = zeroOffValInDegrees
             If cmbUnit.SelectedIndex = 1 Then
-                txtLowerLimit.Text = (lowerLimit2 * 1.8) + 32
-                txtHigherLimit.Text = (HigherLimit2 * 1.8) + 32
-                lblMinRange.Text = (minRange2 * 1.8) + 32
-                lblRange1.Text = (rangeMin2 * 1.8) + 32
-                lblRange2.Text = (rangeMax2 * 1.8) + 32
-                txtZeroOffsetInDegree.Text = (zeroOffsetinDegree2 * 1.8) + 32
+                txtLowerLimit.Text = (lowerLimit * 1.8) + 32
+                txtHigherLimit.Text = (higherLimit * 1.8) + 32
+                lblMinRange.Text = (MinimumRange * 1.8) + 32
+                lblRange1.Text = (lowestRange * 1.8) + 32
+                lblRange2.Text = (highestRange * 1.8) + 32
+                txtZeroOffsetInDegree.Text = (zeroOffValInDegrees * 1.8) + 32
                 lblUnit1.Text = cmbUnit.SelectedItem.ToString
                 lblUnit2.Text = cmbUnit.SelectedItem.ToString
                 lblUnit3.Text = cmbUnit.SelectedItem.ToString
                 lblUnit4.Text = cmbUnit.SelectedItem.ToString
-                lblUnit5.Text = cmbUnit.SelectedItem.ToString
                 lblUnit5.Text = cmbUnit.SelectedItem.ToString
 
             Else
 
-                txtLowerLimit.Text = CDbl(lowerLimit2)
-                txtHigherLimit.Text = CDbl(HigherLimit2)
-                lblMinRange.Text = CDbl(minRange2)
-                lblRange1.Text = CDbl(rangeMin2)
-                lblRange2.Text = CDbl(rangeMax2)
-                txtZeroOffsetInDegree.Text = zeroOffsetinDegree2
+                txtLowerLimit.Text = CDbl(lowerLimit)
+                txtHigherLimit.Text = CDbl(higherLimit)
+                lblMinRange.Text = CDbl(MinimumRange)
+                lblRange1.Text = CDbl(lowestRange)
+                lblRange2.Text = CDbl(highestRange)
+                txtZeroOffsetInDegree.Text = zeroOffValInDegrees
 
                 lblUnit1.Text = cmbUnit.SelectedItem.ToString
                 lblUnit2.Text = cmbUnit.SelectedItem.ToString
                 lblUnit3.Text = cmbUnit.SelectedItem.ToString
                 lblUnit4.Text = cmbUnit.SelectedItem.ToString
-                lblUnit5.Text = cmbUnit.SelectedItem.ToString
                 lblUnit5.Text = cmbUnit.SelectedItem.ToString
 
             End If
