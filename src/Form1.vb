@@ -1652,29 +1652,29 @@ Public Class Form1
             sendBytes = {1, 37, 0, 0}
 
             If sp.IsOpen Then
-                sp.Write(sendBytes, 0, 4)
+                sp.Write(sendBytes, 0, sendBytes.Length)
                 sendBytes = {1, 39, 0, 0}
 
-                sp.Write(sendBytes, 0, 4)
+                sp.Write(sendBytes, 0, sendBytes.Length)
                 sendBytes = {1, 40, 0, 128}
 
-                sp.Write(sendBytes, 0, 4)
+                sp.Write(sendBytes, 0, sendBytes.Length)
                 sendBytes = {1, 32, 0, 1, 214, 4, 6}
 
-                sp.Write(sendBytes, 0, 7)
+                sp.Write(sendBytes, 0, sendBytes.Length)
                 sendBytes = {1, 32, 0, 1, 214, 2, 158}
 
-                sp.Write(sendBytes, 0, 7)
+                sp.Write(sendBytes, 0, sendBytes.Length)
                 sendBytes = {1, 41, 0, 128, 0}
 
-                sp.Write(sendBytes, 0, 5)
+                sp.Write(sendBytes, 0, sendBytes.Length)
 
                 sendBytes = {1, 38, 0, 135}
 
-                sp.Write(sendBytes, 0, 4)
+                sp.Write(sendBytes, 0, sendBytes.Length)
 
                 sendBytes = {1, 16, 0, 0, 255}
-                sp.Write(sendBytes, 0, 5)
+                sp.Write(sendBytes, 0, sendBytes.Length)
 
                 Thread.Sleep(100)
                 ReadUnit()
