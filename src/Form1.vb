@@ -1455,7 +1455,7 @@ Public Class Form1
     ''' the loop ends.
     ''' </summary>
     Private Sub BW1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BW1.DoWork
-40:
+Scan:
         ' The scan and the unit poll set control text from this thread. With this check off, those
         ' calls do not throw InvalidOperationException from the non-UI thread.
         CheckForIllegalCrossThreadCalls = False
@@ -1512,7 +1512,7 @@ Public Class Form1
 
         End If
 
-        GoTo 40
+        GoTo Scan
 
 
     End Sub
